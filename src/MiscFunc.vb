@@ -1,0 +1,2 @@
+Imports GARBEMEX.DLLModule
+Imports GARBEMEX.DBFunctions
