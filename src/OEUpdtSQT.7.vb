@@ -1,4 +1,3 @@
-Imports System.Windows.Forms.DataGridViewCellStyle
 Imports CrystalDecisions.Shared
 Imports CrystalDecisions.CrystalReports
 Imports CrystalDecisions.CrystalReports.Engine

@@ -1,0 +1,3 @@
+''' <summary>The report preview: the report given to CrystalReportViewer1 fills the form.</summary>
+Public Class ShowReport
+End Class
