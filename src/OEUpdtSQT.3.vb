@@ -346,9 +346,6 @@ Partial Public Class OEUpdtSQT
             Dim mAnswer As Object
 
             mDate = vochdate.Value
-            ' misErrors is only reset inside the Yes branch below. So once a failed cancel has
-            ' raised it, this handler returns at once until misErrors is cleared elsewhere.
-            If misErrors > 0 Then Exit Sub
 
             mAnswer = MsgBox("Are You Sure, Cancel this document ?", MsgBoxStyle.YesNo, "Question")
             If mAnswer = MsgBoxResult.Yes Then
@@ -379,17 +376,14 @@ Partial Public Class OEUpdtSQT
                     mQuery = mQuery & "Where vochtype='" & Replace(vochtype.Text, "'", "''") & "' and vochno='" & Replace(vochno.Text, "'", "''") & "' and brancode=" & Val(brancode.Text) & " "
                     mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
                 End If
-                ' This runs whatever the outcome of the three updates above, including when one of
-                ' them returned an error.
-                ADGLLink.RemoveGLLink(brancode.Text, vochtype.Text, vochno.Text)
                 If Len(Trim(mErrMessage)) > 0 Then
-                    ' The count is kept above zero, which blocks further cancels through the check
-                    ' at the top.
                     misErrors = misErrors + 1
                     txtMessage.Text = mErrMessage
                     MsgBox("Cancellation Failed ...... " & Trim(mErrMessage))
                     Exit Sub
                 Else
+                    ' The GL links are removed only once all three updates have succeeded.
+                    ADGLLink.RemoveGLLink(brancode.Text, vochtype.Text, vochno.Text)
                     MsgBox("Document Cancelled Seccessfully!")
                     ' Clearing vochno and CurRec returns the form to view mode with no record
                     ' loaded.

@@ -157,11 +157,11 @@ Partial Public Class OEUpdtSQT
                         DataGridView1.CurrentRow.Cells("staxamnt").Value = Math.Round((Val(DataGridView1.CurrentRow.Cells("amount").Value) - Val(DataGridView1.CurrentRow.Cells("discamnt").Value)) * calcDiv(Val(DataGridView1.CurrentRow.Cells("staxpct").Value), 100), 0)
                         DataGridView1.CurrentRow.Cells("netamnt").Value = Math.Round(Val(DataGridView1.CurrentRow.Cells("amount").Value) - Val(DataGridView1.CurrentRow.Cells("discamnt").Value) + Val(DataGridView1.CurrentRow.Cells("staxamnt").Value), 2)
                     ElseIf DataGridView1.Columns(.CurrentCell.ColumnIndex).Name.ToUpper = "RATE" Then
-                        ' A negative rate is not written to the status bar; it goes to
-                        ' mErrMessage. Exit Sub leaves amount, discount, tax and net as they were
-                        ' and also skips RefrTotal, so the totals are not refreshed.
+                        ' A negative rate is refused in the status bar. Exit Sub leaves amount,
+                        ' discount, tax and net as they were and also skips RefrTotal, so the
+                        ' totals are not refreshed.
                         If Val(DataGridView1.CurrentRow.Cells("rate").Value) < 0 Then
-                            mErrMessage = "Negative Rate is not allowed!"
+                            txtMessage.Text = "Negative Rate is not allowed!"
                             .CurrentCell.Selected = True
                             Beep()
                             Exit Sub

@@ -127,7 +127,7 @@ Partial Public Class OEUpdtSQT
                 End If
 
                 If Not (IsDBNull(rsti.Rows(0).Item("measunit"))) Then
-                    measunit.Text = Val(rsti.Rows(0).Item("measunit"))
+                    measunit.Text = Trim(rsti.Rows(0).Item("measunit"))
                 End If
                 On Error Resume Next
                 If Not (IsDBNull(rsti.Rows(0).Item("pkngunit"))) Then

@@ -116,8 +116,8 @@ Public Class ShowHTMLRpt
     End Sub
 
     ''' <summary>
-    ''' Only the HTML copy is written here. Nothing writes outputFile, so the message reports only
-    ''' whether a file already exists at the chosen path.
+    ''' The page is saved as HTML in a temporary file, which wkhtmltopdf turns into outputFile; the
+    ''' message reports whether outputFile then exists.
     ''' </summary>
     Private Sub cmdPDF_Click_1(sender As Object, e As EventArgs) Handles cmdPDF.Click
         Dim saveFileDialog As New SaveFileDialog()
@@ -149,6 +149,7 @@ Public Class ShowHTMLRpt
                     Try
 
                         Dim source As New Uri(inputFile)
+                        Process.Start("wkhtmltopdf", """" & source.AbsoluteUri & """ """ & outputFile & """").WaitForExit()
 
                         If IO.File.Exists(outputFile) = True Then
                             MsgBox(outputFile + " created successfully!")
