@@ -1,6 +1,7 @@
 -- The tables and columns that GARBEMEX's queries name, for MariaDB. sYearTag is empty: these are
 -- the current year's tables. cancdate, entrdate and updtdate are text, as the save writes '' and
--- 'yyyyMMdd hh:mm' into them; adposting.postdate is 'yyyyMMdd' text.
+-- 'yyyyMMdd hh:mm' into them; adposting.postdate is 'yyyyMMdd' text. sunitcode is double, as the form
+-- finds a sales unit in its list by Val of the code.
 create table if not exists glmast (
   brancode int not null, vochtype varchar(10) not null, vochno varchar(20) not null,
   vochdate date, refno varchar(50), refdate date, remarks varchar(255), remarksheading varchar(100),
@@ -41,7 +42,7 @@ create table if not exists icitemrate (
   itemcode int not null, pcatecode int not null, effedate date not null, batchrate double
 );
 create table if not exists glsalesunits (
-  sunitcode int not null primary key, sunitdesc varchar(100), sunitprefix varchar(10), sunitbrief varchar(30),
+  sunitcode double not null primary key, sunitdesc varchar(100), sunitprefix varchar(10), sunitbrief varchar(30),
   address varchar(255), city varchar(50), country varchar(50), telno varchar(50), mobileno varchar(50), emailid varchar(100),
   ntnno varchar(30), gstno varchar(30), srbno varchar(30), iscancel int
 );
