@@ -58,3 +58,25 @@ Public Class EntryTests
         End Using
     End Sub
 End Class
+
+Public Class NumberColumnTests
+    <Fact>
+    Public Sub NumberCellsTakeOnlyWhatMakesANumber()
+        Session.LoadSample()
+        Using form = Session.OpenForm()
+            form.cmdNew.PerformClick()
+            form.BAdd1.PerformClick()
+            form.DataGridView1.CurrentCell = form.DataGridView1.Rows(0).Cells("rate")
+            form.DataGridView1.BeginEdit(True)
+            Dim box As TextBox = form.DataGridView1.EditingControl
+            Dim taken = Function(text As String, key As Char)
+                            box.Text = text
+                            box.SelectionStart = text.Length
+                            Dim press As New KeyPressEventArgs(key)
+                            Session.Raise(box, "OnKeyPress", press)
+                            Return Not press.Handled
+                        End Function
+            Assert.Equal({True, True, True, False, False, False, False}, {taken("", "-"c), taken("-1", "."c), taken("1.5", "7"c), taken("1.5", "."c), taken("1", "-"c), taken("1", "a"c), taken("1", " "c)})
+        End Using
+    End Sub
+End Class

@@ -88,7 +88,7 @@ End Module
 Friend Class Dialogs
     Friend ReadOnly Texts As New List(Of String)
     Private ReadOnly Answers As Queue(Of Action(Of Form))
-    Private ReadOnly Answered As New List(Of Form)
+    Private ReadOnly Answering As New Dictionary(Of Form, Action(Of Form))
     Private WithEvents Ticker As New Timer With {.Interval = 50}
 
     Friend Sub New(ByVal ParamArray answers() As Action(Of Form))
@@ -100,10 +100,11 @@ Friend Class Dialogs
         Return Sub(dialog) dialog.DialogResult = result
     End Function
 
-    ''' <summary>Chooses the lookup's row whose return field holds value, and presses Enter.</summary>
+    ''' <summary>Types value into the lookup's search box, chooses the row whose return field holds it, and presses Enter.</summary>
     Friend Shared Function Choose(ByVal value As String) As Action(Of Form)
         Return Sub(dialog)
                    Dim lookup As HelpForm = dialog
+                   lookup.txtSearch.Text = value
                    For Each row As DataGridViewRow In lookup.DataGridView1.Rows
                        If row.Cells(lookup.ReturnField).Value.ToString = value Then lookup.DataGridView1.CurrentCell = row.Cells(0)
                    Next
@@ -111,16 +112,20 @@ Friend Class Dialogs
                End Sub
     End Function
 
+    ' A dialog is answered again on each tick until it has closed: Mono can drop an answer given
+    ' while the dialog is still being shown.
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
         For Each dialog As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If dialog.Modal AndAlso dialog.Visible AndAlso Not Answered.Contains(dialog) Then
-                Answered.Add(dialog)
-                Dim field = dialog.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                If field IsNot Nothing Then Texts.Add(field.GetValue(dialog))
-                Answers.Dequeue()(dialog)
-                If Answers.Count = 0 Then Ticker.Stop()
-                Exit For
+            If dialog.Modal AndAlso dialog.Visible Then
+                If Not Answering.ContainsKey(dialog) Then
+                    Answering(dialog) = Answers.Dequeue()
+                    Dim field = dialog.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    If field IsNot Nothing Then Texts.Add(field.GetValue(dialog))
+                End If
+                Answering(dialog)(dialog)
+                Exit Sub
             End If
         Next
+        If Answers.Count = 0 Then Ticker.Stop()
     End Sub
 End Class
