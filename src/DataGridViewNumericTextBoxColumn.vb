@@ -36,7 +36,7 @@ Public Class DataGridViewNumericTextBoxCell
         ' The text as it would stand after the key, the selection replaced by it.
         Dim text As String = box.Text.Remove(box.SelectionStart, box.SelectionLength)
         Select Case e.KeyChar
-            Case "0"c To "9"c, ControlChars.Back
+            Case "0"c To "9"c
             Case "-"c
                 e.Handled = box.SelectionStart > 0 Or text.Contains("-")
             Case "."c

@@ -14,7 +14,6 @@ Public Class HelpForm
 
     Private Sub txtSearch_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtSearch.TextChanged
         Dim rows As DataView = DataGridView1.DataSource
-        If rows Is Nothing Then Exit Sub
         Dim filter As String = ""
         For Each column As DataColumn In rows.Table.Columns
             filter &= IIf(filter = "", "", " or ") & "Convert([" & column.ColumnName & "], 'System.String') like '%" & Replace(txtSearch.Text, "'", "''") & "%'"
