@@ -8,8 +8,8 @@ Public Class HelpForm
 
     Friend Sub ShowRows(ByVal rows As DataTable, ByVal filtertext As String)
         DataGridView1.DataSource = rows.DefaultView
+        ' An empty search keeps every row; a filter text filters through TextChanged.
         txtSearch.Text = filtertext
-        txtSearch_TextChanged(txtSearch, EventArgs.Empty)
     End Sub
 
     Private Sub txtSearch_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtSearch.TextChanged
