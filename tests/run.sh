@@ -5,8 +5,12 @@ set -eu
 cd "$(dirname "$0")/.."
 bash db/setup.sh garbemex_test
 if [ -z "${DISPLAY:-}" ]; then
-  export DISPLAY=:99
-  [ -e /tmp/.X11-unix/X99 ] || { (Xvfb :99 -screen 0 1600x1000x24 >/dev/null 2>&1 &); sleep 2; }
+  # Xvfb takes the first free display and writes its number once it is ready.
+  rm -f /tmp/garbemex-display
+  Xvfb -displayfd 3 -screen 0 1600x1000x24 3>/tmp/garbemex-display >/dev/null 2>&1 &
+  trap "kill $!" EXIT
+  for _ in $(seq 100); do [ -s /tmp/garbemex-display ] && break; sleep 0.1; done
+  export DISPLAY=:$(cat /tmp/garbemex-display)
 fi
 dotnet build tests/GARBEMEX.Tests.vbproj -v q -nologo
 packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')
