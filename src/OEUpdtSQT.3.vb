@@ -181,7 +181,7 @@ Partial Public Class OEUpdtSQT
             ' This looks for a non-cancelled SLS voucher whose squoteno is this quotation number.
             ' A NULL iscancel counts as not cancelled. The first match's vochno is shown in
             ' invcno.
-            mQuery = "Select * from glmast where (iscancel is null or iscancel<=0) and vochtype='SLS' and squoteno='" & Replace(Trim(vochno.Text), "'", "''") & "' "
+            mQuery = "Select * from glmast" & sYearTag & " where (iscancel is null or iscancel<=0) and vochtype='SLS' and squoteno='" & Replace(Trim(vochno.Text), "'", "''") & "' "
             tDt1 = getdata(dsnCompType, dsnCompStr, mQuery)
             If tDt1.Rows.Count >= 1 Then
                 ' A non-empty invcno is what ButtRefr uses to lock edit and cancel.

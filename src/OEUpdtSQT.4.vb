@@ -80,13 +80,13 @@ Partial Public Class OEUpdtSQT
         End If
         mQuery = "brancode=" & Val(brancode.Text) & " and vochtype='" & Replace(Trim(vochtype.Text), "'", "''") & "' "
         mQuery &= "and vochno='" & Replace(Trim(vochno.Text), "'", "''") & "' "
-        If check_tranexist(dsnCompType, dsnCompStr, "glmast", mQuery) = True Then
+        If check_tranexist(dsnCompType, dsnCompStr, "glmast" & sYearTag, mQuery) = True Then
         Else
-            mQuery = "Insert Into glmast(brancode,vochtype,vochno,"
+            mQuery = "Insert Into glmast" & sYearTag & "(brancode,vochtype,vochno,"
             mQuery &= "iscancel,cancuser,cancdate,entruser,entrdate) "
             mQuery &= "Values(" & Val(brancode.Text) & ",'" & Replace(vochtype.Text, "'", "''") & "',"
             mQuery &= "'" & Replace(Trim(vochno.Text), "'", "''") & "',"
-            mQuery &= "0,'','','" & Replace(sUserId, "'", "''") & "','" & Format(Now, "yyyyMMdd hh:mm") & "'"
+            mQuery &= "0,'','','" & Replace(sUserId, "'", "''") & "','" & Format(Now, "yyyyMMdd HH:mm") & "'"
             mQuery &= ")"
             mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
             If Len(Trim(mErrMessage)) <= 0 Then
@@ -118,7 +118,7 @@ Partial Public Class OEUpdtSQT
             mQuery &= "termsncond='" & Trim(Replace(termsncond.Text, "'", "")) & "',"
             mQuery &= "iscancel=0,cancuser='',cancdate=null,"
             mQuery &= "updtuser='" & Replace(sUserId, "'", "''") & "',"
-            mQuery &= "updtdate='" & Format(Now, "yyyy/MM/dd hh:mm") & "' "
+            mQuery &= "updtdate='" & Format(Now, "yyyy/MM/dd HH:mm") & "' "
             mQuery &= "where vochtype='" & Replace(vochtype.Text, "'", "''") & "' and vochno='" & Replace(vochno.Text, "'", "''") & "' and brancode=" & Val(brancode.Text) & " "
             mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
             If Len(Trim(mErrMessage)) > 0 Then
@@ -246,6 +246,8 @@ Partial Public Class OEUpdtSQT
         If Len(Trim(mErrMessage)) <= 0 And Len(Trim(mSql)) > 0 Then
             mErrMessage = exec_sql(dsnCompType, dsnCompStr, mSql)
             If Len(Trim(mErrMessage)) > 0 Then
+                ' The lines written before the failure go, and the lines flagged above come back.
+                exec_sql(dsnCompType, dsnCompStr, "Delete From ictran" & sYearTag & " Where iscancel=0 and vochtype=@p0 and vochno=@p1 and brancode=@p2;Update ictran" & sYearTag & " Set iscancel=0 Where vochtype=@p0 and vochno=@p1 and brancode=@p2", vochtype.Text, vochno.Text, Val(brancode.Text))
                 MsgBox(mErrMessage)
                 Exit Sub
             End If

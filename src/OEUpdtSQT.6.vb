@@ -167,7 +167,7 @@ Partial Public Class OEUpdtSQT
 
                                 If IsDBNull(DtSet1.Rows(0)("batchrate")) Then
                                 Else
-                                    mRate = Val(DtSet1.Rows(0)("batchrate"))
+                                    cRate = Val(DtSet1.Rows(0)("batchrate"))
                                 End If
                             End If
 
@@ -176,7 +176,8 @@ Partial Public Class OEUpdtSQT
                             ' amount, discount and tax cells are each read back by the next line,
                             ' so these five steps must stay in this order.
                             DataGridView1.CurrentRow.Cells("qty").Value = (Val(DataGridView1.CurrentRow.Cells("qtyc").Value) * Val(DataGridView1.CurrentRow.Cells("packsize").Value)) + Val(DataGridView1.CurrentRow.Cells("qtyp").Value)
-                            ' The rate is the item's saleprice, or 0 when saleprice is null.
+                            ' The rate is the first rate row's batchrate, else the item's saleprice, or 0 when
+                            ' saleprice is null.
                             DataGridView1.CurrentRow.Cells("rate").Value = cRate
                             ' Amount is rounded to 2 decimals. For example, 41 at rate 12.50 gives
                             ' 512.50.

@@ -110,13 +110,14 @@ Partial Public Class OEUpdtSQT
                                     End If
                                     If IsDBNull(dt1.Rows(0).Item("batchrate")) Then
                                     Else
-                                        mBatchRate = Val(dt1.Rows(0).Item("batchrate"))
+                                        mMRP = Val(dt1.Rows(0).Item("batchrate"))
                                     End If
                                 End If
                                 ' Quantity is whole packs times pack size plus loose units. For
                                 ' example, qtyc 3, packsize 12 and qtyp 5 give qty 41.
                                 DataGridView1.CurrentRow.Cells("qty").Value = Val(DataGridView1.CurrentRow.Cells("qtyc").Value) * Val(DataGridView1.CurrentRow.Cells("packsize").Value) + Val(DataGridView1.CurrentRow.Cells("qtyp").Value)
-                                ' Rate is the item's saleprice, or 0 when saleprice is null.
+                                ' Rate is the first rate row's batchrate, else the item's saleprice, or 0 when
+                                ' saleprice is null.
                                 DataGridView1.CurrentRow.Cells("rate").Value = mMRP
                                 ' Amount is rounded to 2 decimals: 41 at rate 2.75 is 112.75.
                                 DataGridView1.CurrentRow.Cells("amount").Value = Math.Round(Val(DataGridView1.CurrentRow.Cells("qty").Value) * Val(DataGridView1.CurrentRow.Cells("rate").Value), 2)

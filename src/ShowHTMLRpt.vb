@@ -93,7 +93,7 @@ Public Class ShowHTMLRpt
         Dim saveFileUI As New SaveFileDialog
         saveFileUI.Filter = "Excel Documents (*.xls)|*.xls"
         ' hh is the 12-hour clock, so 13:05:09 becomes "010509" in the default name.
-        saveFileUI.FileName = "Excel_" & Format(Now(), "yyyyMMddhhmmss") + ".xls"
+        saveFileUI.FileName = "Excel_" & Format(Now(), "yyyyMMddHHmmss") + ".xls"
         If saveFileUI.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Cursor = Cursors.WaitCursor
@@ -123,14 +123,14 @@ Public Class ShowHTMLRpt
         Dim saveFileDialog As New SaveFileDialog()
         saveFileDialog.Filter = "PDF File|*.pdf"
         saveFileDialog.Title = "Save PDF File"
-        saveFileDialog.FileName = "PDF_" & Format(Now(), "yyyyMMddhhmmss") + ".pdf"
+        saveFileDialog.FileName = "PDF_" & Format(Now(), "yyyyMMddHHmmss") + ".pdf"
 
         If saveFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Step 1: Take the file name selected by the user
             Dim finalFilePath As String = saveFileDialog.FileName
 
             ' Step 2: Save the WebBrowser content as an HTML file in a temporary location
-            Dim tempHtmlFile As String = sStartupPath & "\temp\" & "html_" & Format(Now(), "yyyyMMddhhmmss") + ".html"
+            Dim tempHtmlFile As String = sStartupPath & "\temp\" & "html_" & Format(Now(), "yyyyMMddHHmmss") + ".html"
             ' Takes the html element as the live document now holds it, not DocumentText. This
             ' needs a loaded document with a body, or it throws before anything is written.
             Dim htmlContent As String = WebBrowser1.Document.Body.Parent.OuterHtml
@@ -169,17 +169,21 @@ Public Class ShowHTMLRpt
         Dim saveFileDialog As New SaveFileDialog()
         saveFileDialog.Filter = "HTML File|*.html"
         saveFileDialog.Title = "Save HTML File"
-        saveFileDialog.FileName = "HTML_" & Format(Now(), "yyyyMMddhhmmss") + ".html"
+        saveFileDialog.FileName = "HTML_" & Format(Now(), "yyyyMMddHHmmss") + ".html"
 
         If saveFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Save the file selected by the user
             Dim finalFilePath As String = saveFileDialog.FileName
 
-            ' Save the WebBrowser content as an HTML file
-            Dim htmlContent As String = WebBrowser1.Document.Body.Parent.OuterHtml
-            ' The same capture as the PDF path, but written straight to the chosen file.
-            File.WriteAllText(finalFilePath, htmlContent, Encoding.GetEncoding(WebBrowser1.Document.Encoding))
-            MessageBox.Show("File saved successfully to " & finalFilePath)
+            Try
+                ' Save the WebBrowser content as an HTML file
+                Dim htmlContent As String = WebBrowser1.Document.Body.Parent.OuterHtml
+                ' The same capture as the PDF path, but written straight to the chosen file.
+                File.WriteAllText(finalFilePath, htmlContent, Encoding.GetEncoding(WebBrowser1.Document.Encoding))
+                MessageBox.Show("File saved successfully to " & finalFilePath)
+            Catch ex As Exception
+                MsgBox(ex.ToString)
+            End Try
         End If
         Cursor = Cursors.Default
     End Sub

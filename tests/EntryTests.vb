@@ -36,7 +36,8 @@ Public Class EntryTests
         Using form = NewQuotation()
             Assert.Equal("Tea 450g", form.DataGridView1.Rows(0).Cells("itemdesc").Value)
             Assert.Equal("PCS", form.DataGridView1.Rows(0).Cells("measunit").Value)
-            Assert.Equal({41, 12.5, 512.5, 51, 17, 78, 539.5}, {Cell(form, "qty"), Cell(form, "rate"), Cell(form, "amount"), Cell(form, "discamnt"), Cell(form, "staxpct"), Cell(form, "staxamnt"), Cell(form, "netamnt")})
+            ' C0001's price category rates item 101 at 12.25 (its sale price is 12.50).
+            Assert.Equal({41, 12.25, 502.25, 50, 17, 77, 529.25}, {Cell(form, "qty"), Cell(form, "rate"), Cell(form, "amount"), Cell(form, "discamnt"), Cell(form, "staxpct"), Cell(form, "staxamnt"), Cell(form, "netamnt")})
             Assert.Equal("PCS", form.measunit.Text)
             Assert.Equal(240.0, Val(form.GridStock.Rows(0).Cells("Stock").Value))
             Session.EditCell(form, "rate", "10")
@@ -54,7 +55,7 @@ Public Class EntryTests
             form.invdiscp.Text = "2.5"
             form.cartamnt.Text = "250"
             form.advtaxp.Text = "0.5"
-            Assert.Equal({41, 512.5, 51, 78, 539.5, 13, 526.5, 776.5, 4, 780.5}, {form.tqty, form.tamount, form.tdiscamnt, form.tstaxamnt, form.gnetamnt, form.invdisca, form.tnetamnt, form.tnetamnt1, form.advtaxa, form.nnetamnt}.Select(Function(box) Val(box.Text)))
+            Assert.Equal({41, 502.25, 50, 77, 529.25, 13, 516.25, 766.25, 4, 770.25}, {form.tqty, form.tamount, form.tdiscamnt, form.tstaxamnt, form.gnetamnt, form.invdisca, form.tnetamnt, form.tnetamnt1, form.advtaxa, form.nnetamnt}.Select(Function(box) Val(box.Text)))
         End Using
     End Sub
 End Class

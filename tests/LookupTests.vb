@@ -23,11 +23,13 @@ Public Class LookupTests
         Session.LoadSample()
         Using form = Session.OpenForm()
             form.cmdNew.PerformClick()
+            form.corrcode.Text = "C0001"
             form.BAdd1.PerformClick()
             form.DataGridView1.CurrentCell = form.DataGridView1.Rows(0).Cells("h_itemcode")
-            Dim dialogs As New Dialogs(Dialogs.Choose("102"))
+            Dim dialogs As New Dialogs(Dialogs.Choose("101"))
             Session.Raise(form.DataGridView1, "OnCellClick", New DataGridViewCellEventArgs(2, 0))
-            Assert.Equal({"102", "Sugar 1kg", "2.75"}, {form.DataGridView1.Rows(0).Cells("itemcode").Value, form.DataGridView1.Rows(0).Cells("itemdesc").Value, form.DataGridView1.Rows(0).Cells("rate").Value.ToString})
+            ' C0001's price category rates item 101 at 12.25; its sale price is 12.50.
+            Assert.Equal({"101", "Tea 450g", "12.25"}, {form.DataGridView1.Rows(0).Cells("itemcode").Value, form.DataGridView1.Rows(0).Cells("itemdesc").Value, form.DataGridView1.Rows(0).Cells("rate").Value.ToString})
         End Using
     End Sub
 

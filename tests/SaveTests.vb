@@ -64,6 +64,47 @@ Public Class SaveTests
     End Sub
 
     <Fact>
+    Public Sub FailedLineWriteKeepsTheSavedLines()
+        Session.LoadSample(Session.Quotation("26KH00001"))
+        Using form = Session.OpenForm("26KH00001")
+            form.cmdEdt.PerformClick()
+            form.BAdd1.PerformClick()
+            Session.EditCell(form, "itemcode", "102")
+            Session.EditCell(form, "itemremarks", New String("x"c, 300))
+            Dim dialogs As New Dialogs(Dialogs.Reply(DialogResult.OK))
+            form.cmdSav.PerformClick()
+            Assert.StartsWith("Data too long", dialogs.Texts.Single)
+            Assert.Equal("1|101|12|0", Session.Value("select group_concat(concat_ws('|',tranno,itemcode,qty,iscancel)) from ictran where vochno='26KH00001'"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub YearTablesTakeTheSaveAndTheInvoice()
+        Dim tables = {"glmast", "ictran", "gltran", "glaccts", "icitems"}
+        Session.LoadSample(tables.Select(Function(table) "drop table if exists " & table & "_y;create table " & table & "_y like " & table).ToArray)
+        exec_sql(dsnCompType, dsnCompStr, "insert into glaccts_y select * from glaccts;insert into icitems_y select * from icitems")
+        sYearTag = "_y"
+        Try
+            Dim number As String
+            Using form = Session.OpenForm()
+                form.cmdNew.PerformClick()
+                form.corrcode.Text = "C0001"
+                form.BAdd1.PerformClick()
+                Session.EditCell(form, "itemcode", "101")
+                form.cmdSav.PerformClick()
+                number = form.vochno.Text
+            End Using
+            Assert.Equal("C0001|1|0", Session.Value("select concat_ws('|',corrcode,(select count(*) from ictran_y),(select count(*) from glmast)) from glmast_y"))
+            exec_sql(dsnCompType, dsnCompStr, "insert into glmast_y (brancode,vochtype,vochno,squoteno,iscancel) values (1,'SLS','26SL00001',@p0,0)", number)
+            Using form = Session.OpenForm(number)
+                Assert.False(form.cmdEdt.Enabled)
+            End Using
+        Finally
+            sYearTag = ""
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub InvoicedQuotationCannotBeEditedOrCancelled()
         Session.LoadSample(Session.Quotation("26KH00001"), "insert into glmast (brancode,vochtype,vochno,squoteno,iscancel) values (1,'SLS','26SL00001','26KH00001',0)")
         Using form = Session.OpenForm("26KH00001")
