@@ -92,7 +92,7 @@ Public Class ShowHTMLRpt
     Private Sub cmdXLS_Click(sender As Object, e As EventArgs) Handles cmdXLS.Click
         Dim saveFileUI As New SaveFileDialog
         saveFileUI.Filter = "Excel Documents (*.xls)|*.xls"
-        ' hh is the 12-hour clock, so 13:05:09 becomes "010509" in the default name.
+        ' HH is the 24-hour clock, so 13:05:09 becomes "130509" in the default name.
         saveFileUI.FileName = "Excel_" & Format(Now(), "yyyyMMddHHmmss") + ".xls"
         If saveFileUI.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
