@@ -67,7 +67,7 @@ Partial Public Class OEUpdtSQT
         Return value
     End Function
 
-    Private Sub OEUpdtSLS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub OEUpdtSQT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim sComponentShortName As String
         Dim currver As String = ""
         sComponentShortName = Me.GetType.Assembly.GetName.Name

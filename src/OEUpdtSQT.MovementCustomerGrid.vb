@@ -135,7 +135,7 @@ Partial Public Class OEUpdtSQT
 
 #Region "Form Resize"
 
-    Private Sub OEUpdtSLS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub OEUpdtSQT_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
         ' Any sizing error is skipped, so a resize never interrupts the form.
         On Error Resume Next

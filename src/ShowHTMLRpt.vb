@@ -37,7 +37,7 @@ Public Class ShowHTMLRpt
     ''' <summary>
     ''' Leaves the cursor at the default in case the form closes while a save has it set to wait.
     ''' </summary>
-    Private Sub ShowReport_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub ShowHTMLRpt_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         Cursor = Cursors.Default
     End Sub
 
@@ -119,7 +119,7 @@ Public Class ShowHTMLRpt
     ''' The page is saved as HTML in a temporary file, which wkhtmltopdf turns into outputFile; the
     ''' message reports whether outputFile then exists.
     ''' </summary>
-    Private Sub cmdPDF_Click_1(sender As Object, e As EventArgs) Handles cmdPDF.Click
+    Private Sub cmdPDF_Click(sender As Object, e As EventArgs) Handles cmdPDF.Click
         Dim saveFileDialog As New SaveFileDialog()
         saveFileDialog.Filter = "PDF File|*.pdf"
         saveFileDialog.Title = "Save PDF File"
