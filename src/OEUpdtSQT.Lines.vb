@@ -23,35 +23,33 @@ Partial Public Class OEUpdtSQT
         mQuery = mQuery & "order by b.tranno "
         DtSet = getdata(dsnCompType, dsnCompStr, mQuery)
 
-        Dim gridRows() As String
         For k = 0 To DtSet.Rows.Count - 1
             ' Lines without an item code are not loaded into the grid.
             If Not IsDBNull(DtSet.Rows(k)("itemcode")) Then
                 ' Rows.Add fills cells in column order, so these 18 positions must follow the
                 ' grid's column order. Index 2 is left empty.
-                Dim ctrlRows(17) As String
-                ctrlRows(0) = IIf(IsDBNull(DtSet.Rows(k)("tranno")), 0, DtSet.Rows(k)("tranno"))
-                ctrlRows(1) = IIf(IsDBNull(DtSet.Rows(k)("itemcode")), " ", DtSet.Rows(k)("itemcode"))
-                ctrlRows(2) = ""
-                ctrlRows(3) = IIf(IsDBNull(DtSet.Rows(k)("itemdesc")), " ", DtSet.Rows(k)("itemdesc"))
-                ctrlRows(4) = IIf(IsDBNull(DtSet.Rows(k)("packsize")), 0, DtSet.Rows(k)("packsize"))
-                ctrlRows(5) = IIf(IsDBNull(DtSet.Rows(k)("pkngunit")), " ", DtSet.Rows(k)("pkngunit"))
-                ctrlRows(6) = IIf(IsDBNull(DtSet.Rows(k)("qtyc")), 0, DtSet.Rows(k)("qtyc"))
-                ctrlRows(7) = IIf(IsDBNull(DtSet.Rows(k)("measunit")), " ", DtSet.Rows(k)("measunit"))
-                ctrlRows(8) = IIf(IsDBNull(DtSet.Rows(k)("qtyp")), 0, DtSet.Rows(k)("qtyp"))
-                ctrlRows(9) = IIf(IsDBNull(DtSet.Rows(k)("qty")), 0, DtSet.Rows(k)("qty"))
-                ctrlRows(10) = IIf(IsDBNull(DtSet.Rows(k)("rate")), 0, DtSet.Rows(k)("rate"))
-                ctrlRows(11) = IIf(IsDBNull(DtSet.Rows(k)("amount")), 0, DtSet.Rows(k)("amount"))
-                ctrlRows(12) = IIf(IsDBNull(DtSet.Rows(k)("discpct")), 0, DtSet.Rows(k)("discpct"))
-                ctrlRows(13) = IIf(IsDBNull(DtSet.Rows(k)("discamnt")), 0, DtSet.Rows(k)("discamnt"))
+                Dim cellValues(17) As String
+                cellValues(0) = IIf(IsDBNull(DtSet.Rows(k)("tranno")), 0, DtSet.Rows(k)("tranno"))
+                cellValues(1) = IIf(IsDBNull(DtSet.Rows(k)("itemcode")), " ", DtSet.Rows(k)("itemcode"))
+                cellValues(2) = ""
+                cellValues(3) = IIf(IsDBNull(DtSet.Rows(k)("itemdesc")), " ", DtSet.Rows(k)("itemdesc"))
+                cellValues(4) = IIf(IsDBNull(DtSet.Rows(k)("packsize")), 0, DtSet.Rows(k)("packsize"))
+                cellValues(5) = IIf(IsDBNull(DtSet.Rows(k)("pkngunit")), " ", DtSet.Rows(k)("pkngunit"))
+                cellValues(6) = IIf(IsDBNull(DtSet.Rows(k)("qtyc")), 0, DtSet.Rows(k)("qtyc"))
+                cellValues(7) = IIf(IsDBNull(DtSet.Rows(k)("measunit")), " ", DtSet.Rows(k)("measunit"))
+                cellValues(8) = IIf(IsDBNull(DtSet.Rows(k)("qtyp")), 0, DtSet.Rows(k)("qtyp"))
+                cellValues(9) = IIf(IsDBNull(DtSet.Rows(k)("qty")), 0, DtSet.Rows(k)("qty"))
+                cellValues(10) = IIf(IsDBNull(DtSet.Rows(k)("rate")), 0, DtSet.Rows(k)("rate"))
+                cellValues(11) = IIf(IsDBNull(DtSet.Rows(k)("amount")), 0, DtSet.Rows(k)("amount"))
+                cellValues(12) = IIf(IsDBNull(DtSet.Rows(k)("discpct")), 0, DtSet.Rows(k)("discpct"))
+                cellValues(13) = IIf(IsDBNull(DtSet.Rows(k)("discamnt")), 0, DtSet.Rows(k)("discamnt"))
 
-                ctrlRows(14) = IIf(IsDBNull(DtSet.Rows(k)("staxpct")), 0, DtSet.Rows(k)("staxpct"))
-                ctrlRows(15) = IIf(IsDBNull(DtSet.Rows(k)("staxamnt")), 0, DtSet.Rows(k)("staxamnt"))
-                ctrlRows(16) = IIf(IsDBNull(DtSet.Rows(k)("netamnt")), 0, DtSet.Rows(k)("netamnt"))
-                ctrlRows(17) = IIf(IsDBNull(DtSet.Rows(k)("itemremarks")), " ", DtSet.Rows(k)("itemremarks"))
+                cellValues(14) = IIf(IsDBNull(DtSet.Rows(k)("staxpct")), 0, DtSet.Rows(k)("staxpct"))
+                cellValues(15) = IIf(IsDBNull(DtSet.Rows(k)("staxamnt")), 0, DtSet.Rows(k)("staxamnt"))
+                cellValues(16) = IIf(IsDBNull(DtSet.Rows(k)("netamnt")), 0, DtSet.Rows(k)("netamnt"))
+                cellValues(17) = IIf(IsDBNull(DtSet.Rows(k)("itemremarks")), " ", DtSet.Rows(k)("itemremarks"))
 
-                gridRows = ctrlRows
-                DataGridView1.Rows.Add(gridRows)
+                DataGridView1.Rows.Add(cellValues)
             End If
         Next
     End Sub

@@ -136,19 +136,18 @@ Partial Public Class OEUpdtSQT
             End If
         End If
         Dim mSql As String = ""
-        Dim mCostRate As String = ""
-        Dim mCost2 As Double = 0.0
+        Dim mCostRate As Double = 0.0
         If Len(Trim(mErrMessage)) <= 0 Then
             mtranno = 0
             For mcntr As Integer = 0 To DataGridView1.Rows.Count - 1
                 If IsDBNull(DataGridView1.Rows(mcntr).Cells("itemcode").Value) = True Then Continue For
                 If Val(DataGridView1.Rows(mcntr).Cells("itemcode").Value) = 0 Then Continue For
-                Dim mcost9 As Double = 0.0
+                Dim mItemCode As Double = 0.0
                 Dim mprice As Double
 
-                mcost9 = Val(DataGridView1.Rows(mcntr).Cells("itemcode").Value)
+                mItemCode = Val(DataGridView1.Rows(mcntr).Cells("itemcode").Value)
                 mprice = 0
-                mCost2 = GetCostRate(Val(brancode.Text), mcost9, vochtype.Text, vochno.Text)
+                mCostRate = GetCostRate(Val(brancode.Text), mItemCode, vochtype.Text, vochno.Text)
 
                 mtranno = mtranno + 1
 
@@ -226,14 +225,14 @@ Partial Public Class OEUpdtSQT
                 End If
                 mSql &= "0,"
                 mSql &= "" & Val(DataGridView1.Rows(mcntr).Cells("qty").Value) * -1 & ","
-                mSql &= "" & mCost2 & ","
-                mSql &= "" & Math.Round(Val(DataGridView1.Rows(mcntr).Cells("qty").Value) * mCost2, 2) & ","
+                mSql &= "" & mCostRate & ","
+                mSql &= "" & Math.Round(Val(DataGridView1.Rows(mcntr).Cells("qty").Value) * mCostRate, 2) & ","
                 mSql &= "0,"
                 mSql &= "'C',-1,"
                 mSql &= "0,"
                 mSql &= "0,"
                 mSql &= "" & Val(DataGridView1.Rows(mcntr).Cells("qty").Value) & ","
-                mSql &= "" & Math.Round(Val(DataGridView1.Rows(mcntr).Cells("qty").Value) * mCost2, 2) & ","
+                mSql &= "" & Math.Round(Val(DataGridView1.Rows(mcntr).Cells("qty").Value) * mCostRate, 2) & ","
 
                 If IsDBNull(DataGridView1.Rows(mcntr).Cells("itemremarks").Value) = True Then
                     mSql &= "'',"

@@ -281,8 +281,8 @@ Partial Public Class OEUpdtSQT
             MsgBox("Data not exist for selected criteria")
             Exit Sub
         End If
-        Dim cReportPath As String
-        cReportPath = Trim(scompnameprint)
+        Dim cCompName As String
+        cCompName = Trim(scompnameprint)
 
         Dim rptDoc As Object
         rptDoc = New OEPrntSQT
@@ -290,7 +290,7 @@ Partial Public Class OEUpdtSQT
 
         ' Parameters are set by position, so this order must match the parameter order defined in
         ' OEPrntSQT.
-        rptDoc.SetParameterValue(0, cReportPath)
+        rptDoc.SetParameterValue(0, cCompName)
         ' Discount, carriage and advance tax parameters come from the on-screen boxes, not the
         ' stored voucher, so unsaved edits appear in the printout.
         rptDoc.SetParameterValue(1, Val(invdiscp.Text))

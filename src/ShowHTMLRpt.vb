@@ -15,8 +15,8 @@ Public Class ShowHTMLRpt
         Dim wp As Keys = msg.WParam.ToInt32
         Select Case wp
             Case Keys.Enter
-                Dim function_to_perform As String = ActiveControl.GetType().Name.Trim().ToString().ToUpper
-                Select Case function_to_perform
+                Dim vType As String = ActiveControl.GetType().Name.Trim().ToString().ToUpper
+                Select Case vType
                     Case ("TextBox".ToUpper)
                         SendKeys.Send("{tab}")
                         Return True
