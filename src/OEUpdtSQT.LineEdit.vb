@@ -11,7 +11,7 @@ Partial Public Class OEUpdtSQT
     ''' </summary>
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         Dim dt As DataTable, dt1 As DataTable
-        Dim mBatchRate As String, mMRP As Double
+        Dim mMRP As Double
         If AddMode >= 1 Then
             If DataGridView1.ReadOnly = False And DataGridView1.RowCount > 0 Then
                 txtMessage.Text = " "
@@ -79,9 +79,8 @@ Partial Public Class OEUpdtSQT
                                 Else
                                     DataGridView1.CurrentRow.Cells("staxpct").Value = Val(dt.Rows(0).Item("staxpct"))
                                 End If
-                                ' Both values start empty or zero on every lookup, so nothing
-                                ' carries over from the previous item when a field is null.
-                                mBatchRate = ""
+                                ' mMRP starts at zero on every lookup, so nothing carries over
+                                ' from the previous item when a field is null.
                                 mMRP = 0
                                 If IsDBNull(dt.Rows(0).Item("saleprice")) = True Then
                                 Else

@@ -137,7 +137,6 @@ Partial Public Class OEUpdtSQT
                                 DataGridView1.CurrentRow.Cells("staxpct").Value = Val(DtSet.Rows(0)("staxpct"))
                             End If
 
-                            Dim mRate As String = ""
                             Dim cRate As Double = 0
                             If IsDBNull(DtSet.Rows(0)("saleprice")) Then
                             Else

@@ -342,10 +342,7 @@ Partial Public Class OEUpdtSQT
     Private Sub cmdDel_Click(sender As System.Object, e As System.EventArgs) Handles cmdDel.Click
         Me.TabControl1.SelectedTab = TabPage1
         If AddMode = Nothing Then
-            Dim mDate As Date
             Dim mAnswer As Object
-
-            mDate = vochdate.Value
 
             mAnswer = MsgBox("Are You Sure, Cancel this document ?", MsgBoxStyle.YesNo, "Question")
             If mAnswer = MsgBoxResult.Yes Then

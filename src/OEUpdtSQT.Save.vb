@@ -28,23 +28,19 @@ Partial Public Class OEUpdtSQT
         RefrTotal()
         misErrors = VariantType.Empty
         If misErrors <= 0 And IsDBNull(vochdate.Value) = True Then
-            Dim yesno As VariantType
-            yesno = MsgBox("Date not properly entered!", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Date not properly entered!", MsgBoxStyle.OkOnly, "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors <= 0 And DataGridView1.Rows.Count <= 0 Then
-            Dim yesno As VariantType
-            yesno = MsgBox("No Child Transactions exist, save will not process further", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("No Child Transactions exist, save will not process further", MsgBoxStyle.OkOnly, "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors <= 0 And Len(Trim(corrcode.Text)) <= 0 Then
-            Dim yesno As VariantType
-            yesno = MsgBox("Invalid Party Code, Document cannot be Saved!", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Invalid Party Code, Document cannot be Saved!", MsgBoxStyle.OkOnly, "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors <= 0 And vochtype.Text = "SQT" And Len(Trim(sunitprefix.Text)) <= 0 Then
-            Dim yesno As VariantType
-            yesno = MsgBox("Invalid Sales Unit Prefix, Document cannot be Saved!", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Invalid Sales Unit Prefix, Document cannot be Saved!", MsgBoxStyle.OkOnly, "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors > 0 Then
@@ -63,8 +59,7 @@ Partial Public Class OEUpdtSQT
             If Len(Trim(mpostdate)) <= 0 Then
             Else
                 If mChek <= Trim(mpostdate) Then
-                    Dim yesno As VariantType
-                    yesno = MsgBox("Cannot enter transactions in Posted Period", MsgBoxStyle.OkOnly, "WARNING")
+                    MsgBox("Cannot enter transactions in Posted Period", MsgBoxStyle.OkOnly, "WARNING")
                     misErrors = misErrors + 1
                 End If
             End If
@@ -143,10 +138,8 @@ Partial Public Class OEUpdtSQT
                 If IsDBNull(DataGridView1.Rows(mcntr).Cells("itemcode").Value) = True Then Continue For
                 If Val(DataGridView1.Rows(mcntr).Cells("itemcode").Value) = 0 Then Continue For
                 Dim mItemCode As Double = 0.0
-                Dim mprice As Double
 
                 mItemCode = Val(DataGridView1.Rows(mcntr).Cells("itemcode").Value)
-                mprice = 0
                 mCostRate = GetCostRate(Val(brancode.Text), mItemCode, vochtype.Text, vochno.Text)
 
                 mtranno = mtranno + 1

@@ -86,8 +86,6 @@ Partial Public Class OEUpdtSQT
     Private Sub ShowStock()
         Dim rsStock As DataTable
         Dim rsti As DataTable
-        Dim rCount As Integer
-        rCount = 0
 
         ' Stock is the signed sum of qty times drcrsign per branch and store. It counts only
         ' non-cancelled stock transactions dated on or before the voucher date.

@@ -116,8 +116,8 @@ Public Class ShowHTMLRpt
     End Sub
 
     ''' <summary>
-    ''' The page is saved as HTML in a temporary file, which wkhtmltopdf turns into outputFile; the
-    ''' message reports whether outputFile then exists.
+    ''' The page is saved as HTML in a temporary file, which wkhtmltopdf turns into the chosen file;
+    ''' the message reports whether that file then exists.
     ''' </summary>
     Private Sub cmdPDF_Click(sender As Object, e As EventArgs) Handles cmdPDF.Click
         Dim saveFileDialog As New SaveFileDialog()
@@ -126,10 +126,10 @@ Public Class ShowHTMLRpt
         saveFileDialog.FileName = "PDF_" & Format(Now(), "yyyyMMddHHmmss") + ".pdf"
 
         If saveFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' Step 1: Take the file name selected by the user
+            ' Take the file name selected by the user
             Dim finalFilePath As String = saveFileDialog.FileName
 
-            ' Step 2: Save the WebBrowser content as an HTML file in a temporary location
+            ' Save the WebBrowser content as an HTML file in a temporary location
             Dim tempHtmlFile As String = sStartupPath & "\temp\" & "html_" & Format(Now(), "yyyyMMddHHmmss") + ".html"
             ' Takes the html element as the live document now holds it, not DocumentText. This
             ' needs a loaded document with a body, or it throws before anything is written.
@@ -139,20 +139,17 @@ Public Class ShowHTMLRpt
             File.WriteAllText(tempHtmlFile, htmlContent, Encoding.GetEncoding(WebBrowser1.Document.Encoding))
 
             If IO.File.Exists(tempHtmlFile) = True Then
-                Dim inputFile As String = tempHtmlFile
-                Dim outputFile As String = finalFilePath
-
                 ' Check if the source file exists
-                If Not File.Exists(inputFile) Then
-                    MsgBox("Error: Input HTML file not found at " & inputFile)
+                If Not File.Exists(tempHtmlFile) Then
+                    MsgBox("Error: Input HTML file not found at " & tempHtmlFile)
                 Else
                     Try
 
-                        Dim source As New Uri(inputFile)
-                        Process.Start("wkhtmltopdf", """" & source.AbsoluteUri & """ """ & outputFile & """").WaitForExit()
+                        Dim source As New Uri(tempHtmlFile)
+                        Process.Start("wkhtmltopdf", """" & source.AbsoluteUri & """ """ & finalFilePath & """").WaitForExit()
 
-                        If IO.File.Exists(outputFile) = True Then
-                            MsgBox(outputFile + " created successfully!")
+                        If IO.File.Exists(finalFilePath) = True Then
+                            MsgBox(finalFilePath + " created successfully!")
                         Else
                             MsgBox("File Creation Error!")
                         End If
