@@ -17,7 +17,7 @@ Partial Public Class OEUpdtSQT
             Case Keys.Enter
                 ' This is the exact runtime type name, so a control derived from one of these
                 ' types does not match and goes to the base handler.
-                Dim vType As String = ActiveControl.[GetType]().Name.Trim().ToString().ToUpper()
+                Dim vType As String = ActiveControl.[GetType]().Name.Trim().ToUpper()
                 If vType = "NumericUpDown".ToUpper() Then
                     SendKeys.Send("{tab}")
                     value = True
@@ -90,7 +90,7 @@ Partial Public Class OEUpdtSQT
         vochtype.Text = sFormpara
         ' The formatted text is converted back to a Date, so sDTDefaultFMT must produce text the
         ' current culture can parse.
-        mCurrDate = Format(Date.Now, sDTDefaultFMT).ToString()
+        mCurrDate = Format(Date.Now, sDTDefaultFMT)
         KeyPreview = True
         ' The branch switch button is shown only when more than one branch exists.
         cmdSwBranch.Visible = (snoofbranches > 1)

@@ -45,7 +45,7 @@ Partial Public Class OEUpdtSQT
                     vochno.Text = "**NEW**"
                     ' The date is round-tripped through the DLLModule default format string. The
                     ' control then holds only what that format keeps.
-                    vochdate.Value = CDate(Format(mCurrDate, DLLModule.sDTDefaultFMT).ToString)
+                    vochdate.Value = CDate(Format(mCurrDate, DLLModule.sDTDefaultFMT))
 
                     sunitcode.Text = sunitdesc.SelectedValue
                     ' The prefix comes from the first non-cancelled sales unit with this code. It
@@ -71,7 +71,7 @@ Partial Public Class OEUpdtSQT
                         If IsDBNull(tDt1.Rows(0)("vochdate")) Then
 
                         Else
-                            vochdate.Value = CDate(Format(tDt1.Rows(0)("vochdate"), DLLModule.sDTDefaultFMT).ToString)
+                            vochdate.Value = CDate(Format(tDt1.Rows(0)("vochdate"), DLLModule.sDTDefaultFMT))
                         End If
 
 

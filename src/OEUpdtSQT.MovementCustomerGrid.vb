@@ -167,7 +167,7 @@ Partial Public Class OEUpdtSQT
             ' The new line number is the row count plus one, so with 3 lines the new one gets 4.
             ' This works because AllowUserToAddRows is off, so no blank new-row placeholder is
             ' counted.
-            .Rows.Add(New Object() {Val(DataGridView1.Rows.Count.ToString) + 1})
+            .Rows.Add(New Object() {DataGridView1.Rows.Count + 1})
         End With
         On Error GoTo 0
         DataGridView1.Focus()

@@ -10,8 +10,8 @@ Partial Public Class OEUpdtSQT
     Private Sub cmdsav_Click(sender As System.Object, e As System.EventArgs) Handles cmdSav.Click
         Dim mTable As DataTable
 
-        spercode.Text = CType(sperdesc.SelectedValue, String)
-        sunitcode.Text = CType(sunitdesc.SelectedValue, String)
+        spercode.Text = sperdesc.SelectedValue
+        sunitcode.Text = sunitdesc.SelectedValue
         sunitprefix.Text = getitem(dsnCompType, dsnCompStr, "select top 1 isnull(sunitprefix,'') as sunitprefix from glsalesunits where isnull(iscancel,0)<=0 and sunitcode=" & Val(sunitcode.Text) & "")
         mQuery = "Select * from glaccts" & sYearTag & " where brancode=" & Val(brancode.Text) & " and acctcode='" & Replace(corrcode.Text, "'", "''") & "' "
         mTable = getdata(dsnCompType, dsnCompStr, mQuery)
@@ -50,7 +50,7 @@ Partial Public Class OEUpdtSQT
         txtMessage.Text = ""
         misErrors = VariantType.Empty
         mErrMessage = ""
-        spercode.Text = CStr(sperdesc.SelectedValue)
+        spercode.Text = sperdesc.SelectedValue
         Dim mChek As String = Format(vochdate.Value, "yyyyMMdd")
         Dim mpostdate As String = ""
         mpostdate = getitem(dsnCompType, dsnCompStr, "select max(postdate) as postdate from adposting ")
@@ -93,7 +93,7 @@ Partial Public Class OEUpdtSQT
         End If
         If Len(Trim(mErrMessage)) <= 0 Then
             mQuery = "Update glmast" & sYearTag & " Set "
-            mQuery &= "vochdate='" & Format(vochdate.Value, "yyyy/MM/dd").ToString & "',"
+            mQuery &= "vochdate='" & Format(vochdate.Value, "yyyy/MM/dd") & "',"
             mQuery &= "sunitcode=" & Val(sunitcode.Text) & ","
             mQuery &= "sunitdesc='" & Replace(Trim(sunitdesc.Text), "'", "''") & "',"
             mQuery &= "sunitprefix='" & Replace(sunitprefix.Text, "'", "''") & "',"
@@ -155,7 +155,7 @@ Partial Public Class OEUpdtSQT
                 mSql &= "iscancel) "
                 mSql &= "Values(" & Val(brancode.Text) & ",'" & Replace(vochtype.Text, "'", "''") & "','" & Replace(vochno.Text, "'", "''") & "',"
                 mSql &= mtranno & ","
-                mSql &= "'" & Format(vochdate.Value, "yyyy/MM/dd").ToString & "',"
+                mSql &= "'" & Format(vochdate.Value, "yyyy/MM/dd") & "',"
                 If IsDBNull(DataGridView1.Rows(mcntr).Cells("itemcode").Value) = True Then
                     mSql &= "0,"
                 Else
@@ -164,7 +164,7 @@ Partial Public Class OEUpdtSQT
                 If IsDBNull(DataGridView1.Rows(mcntr).Cells("itemdesc").Value) = True Then
                     mSql &= "'',"
                 Else
-                    mSql &= "'" & Replace(CStr(DataGridView1.Rows(mcntr).Cells("itemdesc").Value), "'", "''") & "',"
+                    mSql &= "'" & Replace(DataGridView1.Rows(mcntr).Cells("itemdesc").Value, "'", "''") & "',"
                 End If
                 If IsDBNull(DataGridView1.Rows(mcntr).Cells("qty").Value) = True Then
                     mSql &= "0,"

@@ -15,7 +15,7 @@ Public Class ShowHTMLRpt
         Dim wp As Keys = msg.WParam.ToInt32
         Select Case wp
             Case Keys.Enter
-                Dim vType As String = ActiveControl.GetType().Name.Trim().ToString().ToUpper
+                Dim vType As String = ActiveControl.GetType().Name.Trim().ToUpper
                 Select Case vType
                     Case ("TextBox".ToUpper)
                         SendKeys.Send("{tab}")
