@@ -11,7 +11,7 @@ Partial Public Class OEUpdtSQT
     ''' </summary>
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         Dim dt As DataTable, dt1 As DataTable
-        Dim mMRP As Double
+        Dim mRate As Double
         If AddMode >= 1 Then
             If DataGridView1.ReadOnly = False And DataGridView1.RowCount > 0 Then
                 txtMessage.Text = " "
@@ -79,12 +79,12 @@ Partial Public Class OEUpdtSQT
                                 Else
                                     DataGridView1.CurrentRow.Cells("staxpct").Value = Val(dt.Rows(0).Item("staxpct"))
                                 End If
-                                ' mMRP starts at zero on every lookup, so nothing carries over
+                                ' mRate starts at zero on every lookup, so nothing carries over
                                 ' from the previous item when a field is null.
-                                mMRP = 0
+                                mRate = 0
                                 If IsDBNull(dt.Rows(0).Item("saleprice")) = True Then
                                 Else
-                                    mMRP = Val(dt.Rows(0).Item("saleprice"))
+                                    mRate = Val(dt.Rows(0).Item("saleprice"))
                                 End If
                                 ' Finds rates for this item in the price category of the account
                                 ' in corrcode, limited to those effective on or before the voucher
@@ -105,11 +105,11 @@ Partial Public Class OEUpdtSQT
                                 Else
                                     If IsDBNull(dt.Rows(0).Item("saleprice")) = True Then
                                     Else
-                                        mMRP = Val(dt.Rows(0).Item("saleprice"))
+                                        mRate = Val(dt.Rows(0).Item("saleprice"))
                                     End If
                                     If IsDBNull(dt1.Rows(0).Item("batchrate")) Then
                                     Else
-                                        mMRP = Val(dt1.Rows(0).Item("batchrate"))
+                                        mRate = Val(dt1.Rows(0).Item("batchrate"))
                                     End If
                                 End If
                                 ' Quantity is whole packs times pack size plus loose units. For
@@ -117,7 +117,7 @@ Partial Public Class OEUpdtSQT
                                 DataGridView1.CurrentRow.Cells("qty").Value = Val(DataGridView1.CurrentRow.Cells("qtyc").Value) * Val(DataGridView1.CurrentRow.Cells("packsize").Value) + Val(DataGridView1.CurrentRow.Cells("qtyp").Value)
                                 ' Rate is the first rate row's batchrate, else the item's saleprice, or 0 when
                                 ' saleprice is null.
-                                DataGridView1.CurrentRow.Cells("rate").Value = mMRP
+                                DataGridView1.CurrentRow.Cells("rate").Value = mRate
                                 ' Amount is rounded to 2 decimals: 41 at rate 2.75 is 112.75.
                                 DataGridView1.CurrentRow.Cells("amount").Value = Math.Round(Val(DataGridView1.CurrentRow.Cells("qty").Value) * Val(DataGridView1.CurrentRow.Cells("rate").Value), 2)
                                 ' Discount is rounded to whole units. Math.Round defaults to
